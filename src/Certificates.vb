@@ -63,7 +63,6 @@ Public Class Certificates
     Private Shared mystore As New X509Store
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.Enter, ListBox1.Click, ListBox1.DoubleClick, ListBox1.SelectedIndexChanged
-        mystore.Open(OpenFlags.MaxAllowed)
         mystore.Certificates.Clear()
         ListBox2.Items.Clear()
         ' ListBox1 index 0..7 maps to store1..store8. When nothing is selected (index -1), no case
@@ -86,6 +85,7 @@ Public Class Certificates
             Case 8
                 mystore = store8
         End Select
+        mystore.Open(OpenFlags.MaxAllowed)
         Dim tempcert As X509Certificate2
         Dim ie As X509Certificate2Enumerator
         ' ListBox2 rows are added in the same order as mystore.Certificates enumerates.
@@ -262,9 +262,9 @@ Public Class Certificates
                 extractdata(fcert)
             Catch ex As Exception
                 tmp = ex.Message
-                ' A wrong PFX password is recognised only by this exact message text, including
-                ' the trailing line break. Any other error is just shown.
-                If tmp = "The specified network password is not correct." & vbCrLf Then
+                ' A missing or wrong PFX password is recognised by its message text: Windows' text,
+                ' including the trailing line break, or Mono's. Any other error is just shown.
+                If tmp = "The specified network password is not correct." & vbCrLf OrElse tmp = "Unable to decode certificate." Then
                     Dim y As New LoginForm1
                     y.ShowDialog()
                     Try
@@ -328,7 +328,7 @@ Public Class Certificates
 
     Private Sub DeleteCert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteCert.Click
         If ListBox2.SelectedIndex > -1 Then
-            mystore.Open(OpenFlags.MaxAllowed)
+            mystore.Open(OpenFlags.ReadWrite)
             ' The certificate is re-read at the selected index, and the list is rebuilt after
             ' removal so rows stay aligned with the store. TextBox1 is cleared because it showed
             ' the removed certificate.
@@ -366,7 +366,7 @@ Public Class Certificates
                 TextBox1.Clear()
                 Try
                     Dim tcert As New X509Certificate2(file)
-                    mystore.Open(OpenFlags.MaxAllowed)
+                    mystore.Open(OpenFlags.ReadWrite)
                     mystore.Add(tcert)
                     Dim tempcert As X509Certificate2
                     Dim ie As X509Certificate2Enumerator
@@ -382,7 +382,7 @@ Public Class Certificates
                     tmp = ex.Message
                     ' Same password handling as in Viewcert_Click. On retry the store is opened
                     ' ReadWrite and the list is rebuilt.
-                    If tmp = "The specified network password is not correct." & vbCrLf Then
+                    If tmp = "The specified network password is not correct." & vbCrLf OrElse tmp = "Unable to decode certificate." Then
                         Dim y As New LoginForm1
                         y.ShowDialog()
                         Try
