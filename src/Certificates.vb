@@ -228,11 +228,16 @@ Public Class Certificates
             TextBox1.AppendText(tmp & vbCrLf)
         End While
 
-        tmp = cert.PublicKey.Key.ToXmlString(False)
-        TextBox1.AppendText(vbCrLf & "======== Public Key ========" & vbCrLf & tmp & vbCrLf)
-        TextBox1.AppendText("Siganture Alorithm: " & cert.PublicKey.Key.SignatureAlgorithm & vbCrLf)
-        TextBox1.AppendText("Exchange Alorithm: " & cert.PublicKey.Key.KeyExchangeAlgorithm & vbCrLf)
-        TextBox1.AppendText("Key size: " & cert.PublicKey.Key.KeySize.ToString & vbCrLf)
+        ' Reading PublicKey.Key fails for a key type the framework cannot decode, such as an
+        ' elliptic-curve key. The empty Catch then leaves the public-key section out.
+        Try
+            tmp = cert.PublicKey.Key.ToXmlString(False)
+            TextBox1.AppendText(vbCrLf & "======== Public Key ========" & vbCrLf & tmp & vbCrLf)
+            TextBox1.AppendText("Siganture Alorithm: " & cert.PublicKey.Key.SignatureAlgorithm & vbCrLf)
+            TextBox1.AppendText("Exchange Alorithm: " & cert.PublicKey.Key.KeyExchangeAlgorithm & vbCrLf)
+            TextBox1.AppendText("Key size: " & cert.PublicKey.Key.KeySize.ToString & vbCrLf)
+        Catch ex As Exception
+        End Try
         ' Reading PrivateKey fails when the certificate has no private key or it cannot be read.
         ' The empty Catch then leaves the private-key section out.
         Try
@@ -250,7 +255,7 @@ Public Class Certificates
 
     Private Sub Viewcert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewCert.Click
 
-        OpenFileDialog1.InitialDirectory = Environment.SpecialFolder.MyComputer
+        OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
         OpenFileDialog1.DefaultExt = "cer, pfx"
         OpenFileDialog1.Filter = "Public keys (*.cer)|*.cer|Certificate with all keys (*.pfx)|*.pfx"
         OpenFileDialog1.FileName = ""
@@ -357,7 +362,7 @@ Public Class Certificates
         If ListBox1.SelectedIndex > -1 Then
 
 
-            OpenFileDialog1.InitialDirectory = Environment.SpecialFolder.MyComputer
+            OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
             OpenFileDialog1.DefaultExt = "cer, pfx"
             OpenFileDialog1.Filter = "Public keys (*.cer)|*.cer|Certificate with all keys (*.pfx)|*.pfx"
             OpenFileDialog1.FileName = ""
@@ -368,6 +373,10 @@ Public Class Certificates
                     Dim tcert As New X509Certificate2(file)
                     mystore.Open(OpenFlags.ReadWrite)
                     mystore.Add(tcert)
+                    ' The store is opened again so the rows below follow the order in which the
+                    ' other handlers, opening it afresh, index its certificates.
+                    mystore.Close()
+                    mystore.Open(OpenFlags.ReadWrite)
                     Dim tempcert As X509Certificate2
                     Dim ie As X509Certificate2Enumerator
                     ListBox2.Items.Clear()
@@ -379,6 +388,7 @@ Public Class Certificates
                     TextBox1.Clear()
                     mystore.Close()
                 Catch ex As Exception
+                    mystore.Close()
                     tmp = ex.Message
                     ' Same password handling as in Viewcert_Click. On retry the store is opened
                     ' ReadWrite and the list is rebuilt.
@@ -389,6 +399,8 @@ Public Class Certificates
                             Dim tcert As New X509Certificate2(file, pass, X509KeyStorageFlags.Exportable)
                             mystore.Open(OpenFlags.ReadWrite)
                             mystore.Add(tcert)
+                            mystore.Close()
+                            mystore.Open(OpenFlags.ReadWrite)
                             Dim tempcert As X509Certificate2
                             Dim ie As X509Certificate2Enumerator
                             ListBox2.Items.Clear()
@@ -400,6 +412,7 @@ Public Class Certificates
                             TextBox1.Clear()
                             mystore.Close()
                         Catch exum As Exception
+                            mystore.Close()
                             MsgBox(exum.Message)
                         End Try
                     Else

@@ -8,12 +8,14 @@ Public Class StoreTests
     Private Const Subject As String = "CN=Galvavex Test"
     Private ReadOnly cer As String = Path.Combine(Data, "test.cer")
     Private ReadOnly pfx As String = Path.Combine(Data, "test.pfx")
+    ' An elliptic-curve certificate, "CN=Galvavex Test EC".
+    Private ReadOnly ec As String = Path.Combine(Data, "ec.cer")
 
     Private Shared Function InStore(Optional add As X509Certificate2 = Nothing, Optional remove As Boolean = False) As Integer
         Dim store As New X509Store(StoreName.TrustedPeople, StoreLocation.CurrentUser)
         store.Open(OpenFlags.ReadWrite)
         If add IsNot Nothing Then store.Add(add)
-        Dim found = store.Certificates.Cast(Of X509Certificate2).Where(Function(c) c.Subject = Subject).ToList()
+        Dim found = store.Certificates.Cast(Of X509Certificate2).Where(Function(c) c.Subject.StartsWith(Subject)).ToList()
         If remove Then found.ForEach(Sub(c) store.Remove(c))
         store.Close()
         Return found.Count
@@ -37,6 +39,7 @@ Public Class StoreTests
     <Fact>
     Public Sub ChoosingStoreListsItsCertificatesAndRowShowsDetails()
         InStore(New X509Certificate2(cer))
+        InStore(New X509Certificate2(ec))
         Dim f = MainWindow()
         f.ListBox1.SelectedIndex = People
         Assert.Contains(Subject, Rows(f))
@@ -44,6 +47,9 @@ Public Class StoreTests
         Assert.Contains("Subject name: " & Subject, f.TextBox1.Text)
         Assert.Contains("Serial number: hex=0A1B dec=2587", f.TextBox1.Text)
         Assert.Contains("ABN: 12345678901", f.TextBox1.Text)
+
+        f.ListBox2.SelectedIndex = f.ListBox2.Items.IndexOf(Subject & " EC")
+        Assert.Contains("Subject name: " & Subject & " EC", f.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -80,6 +86,18 @@ Public Class StoreTests
         Assert.Empty(Messages)
         Assert.Contains(Subject, Rows(f))
         Assert.Equal(1, InStore())
+
+        ' Each row shows its own certificate after Add, whichever order the store keeps them in.
+        For Each added In {ec, cer}
+            InStore(remove:=True)
+            InStore(New X509Certificate2(If(added = ec, cer, ec)))
+            ChooseFile(f.OpenFileDialog1, added)
+            f.AddCert.PerformClick()
+            For Each row In Rows(f)
+                f.ListBox2.SelectedIndex = f.ListBox2.Items.IndexOf(row)
+                Assert.Contains("Subject name: " & row, f.TextBox1.Lines)
+            Next
+        Next
     End Sub
 
     <Fact>
