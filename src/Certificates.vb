@@ -62,7 +62,7 @@ Public Class Certificates
     ''' </summary>
     Private Shared mystore As New X509Store
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.Enter, ListBox1.Click, ListBox1.DoubleClick, ListBox1.SelectedIndexChanged
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.Enter, ListBox1.Click, ListBox1.DoubleClick, ListBox1.SelectedIndexChanged
         mystore.Certificates.Clear()
         ListBox2.Items.Clear()
         ' ListBox1 index 0..7 maps to store1..store8. When nothing is selected (index -1), no case
@@ -320,8 +320,8 @@ Public Class Certificates
                                 My.Computer.FileSystem.WriteAllBytes(file, bin, False)
                             End If
 
-                        Catch ext As Exception
-                            MsgBox(ext.Message)
+                        Catch ex As Exception
+                            MsgBox(ex.Message)
                         End Try
                     End If
                 End If
@@ -352,7 +352,7 @@ Public Class Certificates
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Click
+    Private Sub TextBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Click
         ' Every click in TextBox1 copies the current selection to the clipboard.
         TextBox1.Copy()
     End Sub
@@ -429,7 +429,7 @@ Public Class Certificates
         Process.Start(LinkLabel1.Text)
     End Sub
 
-    Private Sub TextBox1_LinkClick(ByVal text As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles TextBox1.LinkClicked
+    Private Sub TextBox1_LinkClick(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles TextBox1.LinkClicked
         Process.Start(e.LinkText)
     End Sub
 
