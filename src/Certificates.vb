@@ -3,7 +3,7 @@ Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Runtime.InteropServices
 Imports System.Security
-Imports System.io
+Imports System.IO
 
 ''' <summary>
 ''' Main window. It lists the current user's stores, shows one certificate's details in TextBox1,
@@ -22,7 +22,7 @@ Public Class Certificates
     Dim newfile3 As String = "c:\vb\CMaker\exp.pfx"
     Dim bar As Byte()
     Dim bin() As Byte
-    Dim cc, cco As [Char]
+    Dim cc, cco As Char
     Dim strarr() As String
 
     Dim store1 As New X509Store(System.Security.Cryptography.X509Certificates.StoreName.Root, StoreLocation.CurrentUser)
@@ -36,7 +36,7 @@ Public Class Certificates
     ''' <summary>
     ''' The order must match store1..store8, because the position in ListBox1 picks the store.
     ''' </summary>
-    Dim storename() As [String] = {"Trusted root certificates", "Other users certificates", "Personal certificates", "Third-party certificates", "Intermediate certificate authorities(CAs)", "Trusted people and resources certificates", "Trusted publishers", "Revoked certificates"}
+    Dim storename() As String = {"Trusted root certificates", "Other users certificates", "Personal certificates", "Third-party certificates", "Intermediate certificate authorities(CAs)", "Trusted people and resources certificates", "Trusted publishers", "Revoked certificates"}
     Dim certColl As X509Certificate2Collection
     Dim i, j, k As Integer
     Dim asciiEncoding As Encoding = Encoding.ASCII
