@@ -1,4 +1,4 @@
-''' <summary>Start, trial and registration, copy, resize and exit (J1, J2, J3, J10, J11, J13).</summary>
+''' <summary>Start, trial and registration, copy, resize and exit.</summary>
 Public Class StartTests
     Inherits UiTest
 

@@ -1,5 +1,5 @@
 
-''' <summary>Stores and certificate files: browse, show, view, add, delete and export (J4 to J9).</summary>
+''' <summary>Stores and certificate files: browse, show, view, add, delete and export.</summary>
 Public Class StoreTests
     Inherits UiTest
 
