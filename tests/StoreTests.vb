@@ -1,4 +1,3 @@
-
 ''' <summary>Stores and certificate files: browse, show, view, add, delete and export.</summary>
 Public Class StoreTests
     Inherits UiTest
